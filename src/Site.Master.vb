@@ -23,7 +23,6 @@ Partial Public Class Site
         Response.Cache.SetNoStore()
         ' Timeout is in minutes and is reset on every load.
         Session.Timeout = 45
-        MsgBox(Session.Item("UserName"))
 
         StrWelcome = "مرحباً " & Session.Item("StudentName")
         LblWelcome.Text = StrWelcome
@@ -145,7 +144,7 @@ Partial Public Class Site
             SqlConn.Close()
             Session.Item("ItemWindowsFinished") = "True"
             ' Redirect ends the response here, so nothing after it runs.
-            Response.Redirect("mainPage.aspx")
+            Response.Redirect("mainpage.aspx")
         End If
     End Sub
     Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
