@@ -13,6 +13,7 @@ Public Class Browser
     ''' <summary>The last page; set it to go back to an earlier one.</summary>
     Public Property Page As String
     Public Property Url As Uri
+    Public Property Status As HttpStatusCode
 
     Public Function Open(ByVal Path As String) As Browser
         Return Load(Client.GetAsync(Path).Result)
@@ -75,6 +76,7 @@ Public Class Browser
     Private Function Load(ByVal Response As HttpResponseMessage) As Browser
         Page = Response.Content.ReadAsStringAsync().Result
         Url = Response.RequestMessage.RequestUri
+        Status = Response.StatusCode
         Return Me
     End Function
 
