@@ -7,19 +7,12 @@
             <asp:TableCell><asp:Label ID="LBlStudentName" runat="server" /></asp:TableCell>
             <asp:TableCell><asp:Label ID="LblCommentWriteDate" runat="server" /></asp:TableCell>
         </asp:TableRow>
-        <asp:TableRow>
-            <asp:TableCell ColumnSpan="2">
-                <asp:Label ID="Label1" runat="server" Text="تعليقك" /><br />
-                <asp:TextBox ID="TxtComment" runat="server" TextMode="MultiLine" Rows="4" Columns="60" />
-                <ajaxToolkit:TextBoxWatermarkExtender ID="TxtComment_TextBoxWatermarkExtender" runat="server" TargetControlID="TxtComment" WatermarkText="اكتب تعليقك هنا" />
-                <ajaxToolkit:DropShadowExtender ID="TxtComment_DropShadowExtender" runat="server" TargetControlID="TxtComment" />
-            </asp:TableCell>
-        </asp:TableRow>
-        <asp:TableRow>
-            <asp:TableCell ColumnSpan="2">
-                <asp:Button ID="BtnSave" runat="server" Text="حفظ" CausesValidation="false" />
-                <asp:Button ID="BtnCancel" runat="server" Text="إلغاء" CausesValidation="false" OnClientClick="this.form.reset(); return false;" />
-            </asp:TableCell>
-        </asp:TableRow>
     </asp:Table>
+    <asp:Label ID="Label1" runat="server" Text="تعليقك" /><br />
+    <asp:TextBox ID="TxtComment" runat="server" TextMode="MultiLine" Rows="4" Columns="60" />
+    <ajaxToolkit:TextBoxWatermarkExtender ID="TxtComment_TextBoxWatermarkExtender" runat="server" TargetControlID="TxtComment" WatermarkText="اكتب تعليقك هنا" />
+    <ajaxToolkit:DropShadowExtender ID="TxtComment_DropShadowExtender" runat="server" TargetControlID="TxtComment" />
+    <br />
+    <asp:Button ID="BtnSave" runat="server" Text="حفظ" CausesValidation="false" />
+    <asp:Button ID="BtnCancel" runat="server" Text="إلغاء" CausesValidation="false" OnClientClick="this.form.reset(); return false;" />
 </asp:Content>

@@ -44,7 +44,7 @@ Public Class ForumTests
     Public Sub AnEmptyCommentStoresNothingAndSaysSo()
         Dim Student As Browser = Register(NewUserName()).Open("Fourms.aspx")
         Dim Before As Long = CommentCount()
-        Student.Click("BtnSave", "TxtComment", "")
+        Student.Click("BtnSave")
         Assert.True(Student.IsShown("Panel8"))
         Assert.Contains("لم يتم أدخال تعليقك لعدم كتابة أى تعليق", Student.Text("Panel8"))
         Assert.Equal(Before, CommentCount())
