@@ -1,5 +1,6 @@
 ' Stand-in for the AjaxControlToolkit package, which no registry here serves. Only the members that the
-' site and its markup use, doing their work on the server while the page renders, with no client script.
+' site and its markup use, doing their work on the server while the page renders; the one client script
+' is the modal popup's OK and Cancel controls closing it in the browser.
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 
@@ -32,8 +33,9 @@ End Class
 
 ''' <summary>
 ''' After Show() (and no later Hide()) in a request, renders the control that PopupControlID names as a
-''' modal box at X, Y over a backdrop; otherwise leaves it as the markup has it. Buttons in the popup
-''' post back as usual.
+''' modal box at X, Y over a backdrop; otherwise leaves it as the markup has it. The controls that
+''' OkControlID and CancelControlID name close the popup in the browser without posting back; other
+''' buttons in the popup post back as usual.
 ''' </summary>
 Public Class ModalPopupExtender
     Inherits ExtenderControlBase
@@ -57,7 +59,8 @@ Public Class ModalPopupExtender
 
     Protected Overrides Sub Extend()
         If Not Shown Then Exit Sub
-        With FindWebControl(PopupControlID).Style
+        Dim Popup As WebControl = FindWebControl(PopupControlID)
+        With Popup.Style
             .Item("display") = "block"
             .Item("position") = "fixed"
             .Item("left") = X & "px"
@@ -65,11 +68,20 @@ Public Class ModalPopupExtender
             .Item("z-index") = "10001"
             If DropShadow Then .Item("box-shadow") = ShadowStyle
         End With
+        For Each CloseID As String In {OkControlID, CancelControlID}
+            If String.IsNullOrEmpty(CloseID) OrElse FindWebControl(CloseID) Is Nothing Then Continue For
+            FindWebControl(CloseID).Attributes("onclick") = "document.getElementById('" & Popup.ClientID &
+                "').style.display = document.getElementById('" & BackgroundID() & "').style.display = 'none'; return false;"
+        Next
     End Sub
+
+    Private Function BackgroundID() As String
+        Return ClientID & "_backgroundElement"
+    End Function
 
     Protected Overrides Sub Render(ByVal writer As HtmlTextWriter)
         If Shown And Enabled Then
-            writer.Write("<div class=""modalBackground"" style=""position:fixed;left:0;top:0;width:100%;height:100%;background:#000;opacity:0.5;z-index:10000""></div>")
+            writer.Write("<div id=""" & BackgroundID() & """ class=""modalBackground"" style=""position:fixed;left:0;top:0;width:100%;height:100%;background:#000;opacity:0.5;z-index:10000""></div>")
         End If
     End Sub
 End Class

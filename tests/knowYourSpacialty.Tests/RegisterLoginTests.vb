@@ -68,5 +68,9 @@ Public Class RegisterLoginTests
         Dim Visitor As Browser = New Browser().Open("mainpage.aspx")
         Assert.True(Visitor.IsShown("pnl"))
         Assert.EndsWith("/register.aspx", Visitor.Click("btnok").Url.AbsolutePath)
+        Using Page As New Chromium()
+            Page.Open("mainpage.aspx")
+            Assert.True(Page.ClickPosts("btnok"))
+        End Using
     End Sub
 End Class
