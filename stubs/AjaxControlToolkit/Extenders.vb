@@ -68,10 +68,11 @@ Public Class ModalPopupExtender
             .Item("z-index") = "10001"
             If DropShadow Then .Item("box-shadow") = ShadowStyle
         End With
+        Dim CloseScript As String = "document.getElementById('" & Popup.ClientID & "').style.display = document.getElementById('" &
+            BackgroundID() & "').style.display = 'none'; return false;"
         For Each CloseID As String In {OkControlID, CancelControlID}
-            If String.IsNullOrEmpty(CloseID) OrElse FindWebControl(CloseID) Is Nothing Then Continue For
-            FindWebControl(CloseID).Attributes("onclick") = "document.getElementById('" & Popup.ClientID &
-                "').style.display = document.getElementById('" & BackgroundID() & "').style.display = 'none'; return false;"
+            Dim CloseControl As WebControl = If(String.IsNullOrEmpty(CloseID), Nothing, FindWebControl(CloseID))
+            If CloseControl IsNot Nothing Then CloseControl.Attributes("onclick") = CloseScript
         Next
     End Sub
 
