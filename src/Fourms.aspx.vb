@@ -30,16 +30,16 @@ Public Class Fourms
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Session("Messege") = ""
-        ' Opened on every request; BtnSave_Click reuses this command because Page_Load runs before
-        ' click handlers.
+        ' Opened on every request and closed when the page unloads; BtnSave_Click reuses this command
+        ' because Page_Load runs before click handlers.
         SqlConn = New SqlConnection(Session("Connection"))
         SqlConn.Open()
         SqlCommand = New SqlCommand
         SqlCommand.Connection = SqlConn
 
-        ' Holds today's UTC date only, and BtnSave parses it back, so a saved CommentDate carries
-        ' no time of day.
-        LblCommentWriteDate.Text = DateTime.UtcNow.Date.ToString
+        ' Holds the UTC date and time, and BtnSave parses it back, so comments of one day keep their
+        ' posting order.
+        LblCommentWriteDate.Text = DateTime.UtcNow.ToString
         LBlStudentName.Text = Server.HtmlEncode(Convert.ToString(Session("Studentname")))
 
         'Prepare the SqlQuery to select the comments.
@@ -115,6 +115,10 @@ Public Class Fourms
             ' Any failure in the insert shows the master page's general error popup.
             ShowPanel("Label1", "Panel5", "Button1")
         End Try
+    End Sub
+
+    Private Sub Fourms_Unload(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Unload
+        SqlConn.Close()
     End Sub
 
     ''' <summary>

@@ -114,9 +114,9 @@ Partial Public Class Site
         ModalPopUpProperty("false", "ImgButtonGal6", "Panel6", "LblGal6", "400", "200")
     End Sub
     Private Sub BtnResultOk_Click(sender As Object, e As EventArgs) Handles BtnResultOk.Click
-        ' The selected value is converted to Boolean, so any nonzero number goes on to be saved
-        ' and "0" does not.
-        If RBLSurvey.SelectedValue Then
+        ' The selected value is converted to a number, so any nonzero number goes on to be saved,
+        ' and "0" or no choice does not.
+        If Val(RBLSurvey.SelectedValue) Then
             Dim IntRBLValue As Integer = CInt(RBLSurvey.SelectedValue)
             SqlConn = New SqlConnection(Session.Item("Connection"))
             SqlConn.Open()

@@ -32,7 +32,8 @@ Public Class About
                 CobSchoolCode.SelectedIndex = 0
             End If
         Catch exp As Exception
-            MsgBox(exp.Message)
+            SqlConn?.Close()
+            Throw
         End Try
     End Sub
 
@@ -42,6 +43,7 @@ Public Class About
     Protected Sub Submit2_Click(sender As Object, e As EventArgs) Handles Submit2.Click
         Dim RTVal As Integer
         Dim SpecialEduSelected As Integer
+        If Not IsValid Then Exit Sub
         SqlConn = New SqlConnection(Session("Connection"))
         SqlConn.Open()
         SqlQuery = "SELECT UserName, Password, StudentName FROM StudentID WHERE (UserName = @UserName)"
@@ -90,8 +92,8 @@ Public Class About
             SqlCommand.Parameters.AddWithValue("@SchoolName", CobSchoolCode.SelectedItem.Text.ToString)
             SqlCommand.Parameters.AddWithValue("@IdaraName", CobIdaraCode.SelectedItem.Text.ToString)
             SqlCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@RePassword", TxtRe_EnterPassword.Text.ToString)
+            SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUserName.Text, TxtPassword.Text))
+            SqlCommand.Parameters.AddWithValue("@RePassword", Passwords.Hash(TxtUserName.Text, TxtRe_EnterPassword.Text))
             SqlCommand.Parameters.AddWithValue("@Email", TxtEMail.Text.ToString)
             RTVal = SqlCommand.ExecuteNonQuery
             SqlQuery = "SELECT UserName, Password, StudentName, StudentCode FROM StudentID WHERE (UserName = @UserName and Password = @Password)"
@@ -99,7 +101,7 @@ Public Class About
             SqlCommand.Connection = SqlConn
             SqlCommand.CommandText = SqlQuery
             SqlCommand.Parameters.AddWithValue("@UserName", TxtUserName.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
+            SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUserName.Text, TxtPassword.Text))
             SqlDataReader = SqlCommand.ExecuteReader
             If SqlDataReader.HasRows Then
                 SqlDataReader.Read()
@@ -107,6 +109,8 @@ Public Class About
                 Session("UserName") = SqlDataReader("UserName")
                 Session("Password") = SqlDataReader("Password")
                 Session("StudentCode") = SqlDataReader("StudentCode")
+                SqlDataReader.Close()
+                SqlConn.Close()
                 Response.Redirect("mainpage.aspx")
             End If
 

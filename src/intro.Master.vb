@@ -51,7 +51,7 @@ Public Class intro
         SqlCommand.Connection = SqlConn
         SqlCommand.CommandText = SqlQuery
         SqlCommand.Parameters.AddWithValue("@UserName", TxtUserNameLogin.Text.ToString())
-        SqlCommand.Parameters.AddWithValue("@Password", TxtPasswordLogin.Text.ToString())
+        SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUserNameLogin.Text, TxtPasswordLogin.Text))
         SqlDataReader = SqlCommand.ExecuteReader()
         If SqlDataReader.HasRows Then
             SqlDataReader.Read()

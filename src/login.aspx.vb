@@ -44,6 +44,8 @@ Partial Public Class login
 
             End If
         Catch ex As Exception
+            SqlConn?.Close()
+            Throw
         End Try
     End Sub
 
@@ -82,7 +84,7 @@ Partial Public Class login
 
         SqlCommand.CommandText = SqlQuery
         SqlCommand.Parameters.AddWithValue("@UserName", TxtUserNameLogin.Text.ToString)
-        SqlCommand.Parameters.AddWithValue("@Password", TxtPasswordLogin.Text.ToString)
+        SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUserNameLogin.Text, TxtPasswordLogin.Text))
         SqlDataReader = SqlCommand.ExecuteReader
 
         If SqlDataReader.HasRows Then
@@ -98,6 +100,8 @@ Partial Public Class login
             TxtUserNameLogin.Text = ""
             TxtPasswordLogin.Text = ""
             LblLoginError.Visible = True
+            SqlDataReader.Close()
+            SqlConn.Close()
             Exit Sub
         End If
 
@@ -191,8 +195,8 @@ Partial Public Class login
             SqlCommand.Parameters.AddWithValue("@SchoolName", CobSchoolCode.SelectedItem.Text.ToString)
             SqlCommand.Parameters.AddWithValue("@IdaraName", CobIdaraCode.SelectedItem.Text.ToString)
             SqlCommand.Parameters.AddWithValue("@UserName", TxtUsername.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@RePassword", TxtRe_EnterPassword.Text.ToString)
+            SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUsername.Text, TxtPassword.Text))
+            SqlCommand.Parameters.AddWithValue("@RePassword", Passwords.Hash(TxtUsername.Text, TxtRe_EnterPassword.Text))
             SqlCommand.Parameters.AddWithValue("@Email", TxtEMail.Text.ToString)
             Dim tmp As Integer = SqlCommand.ExecuteNonQuery
             SqlQuery = "SELECT UserName, Password, StudentName, StudentCode FROM StudentID WHERE (UserName = ? and Password = ?)"
@@ -202,7 +206,7 @@ Partial Public Class login
 
             SqlCommand.CommandText = SqlQuery
             SqlCommand.Parameters.AddWithValue("@UserName", TxtUsername.Text.ToString)
-            SqlCommand.Parameters.AddWithValue("@Password", TxtPassword.Text.ToString)
+            SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUsername.Text, TxtPassword.Text))
             SqlDataReader = SqlCommand.ExecuteReader
 
             If SqlDataReader.HasRows Then
@@ -212,6 +216,8 @@ Partial Public Class login
                 Session("UserName") = SqlDataReader.Item("UserName")
                 Session("Password") = SqlDataReader.Item("Password")
                 Session("StudentCode") = SqlDataReader.Item("StudentCode")
+                SqlDataReader.Close()
+                SqlConn.Close()
                 Response.Redirect("mainpage.aspx")
             End If
         End If

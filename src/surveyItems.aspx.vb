@@ -39,9 +39,6 @@ Public Class SurveyItems
         Sql_SurveyItemsDataTable = New DataTable
         Sql_SurveyItemsDataAdapter.SelectCommand = SqlCommand
         Sql_SurveyItemsDataAdapter.Fill(Sql_SurveyItemsDataTable)
-        ' Moves ItemNo one past the count so the totals branch runs on this request. For example,
-        ' ItemCount 30 and ItemNo 30 give ItemNo 31.
-        If Session("ItemCount") = Session("ItemNo") Then Session("ItemNo") = Session("ItemNo") + 1
         If Session("ItemCount") < Session("ItemNo") Then
             SqlQuery = "SELECT * FROM SurveyItemsResponse where (StudentCode = @StudentCode)"
             SqlCommand.CommandText = SqlQuery
@@ -129,7 +126,7 @@ Public Class SurveyItems
     ''' <summary>
     ''' Saves the answer in the column named by the current ItemCode, on the student's single
     ''' response row, then advances to the next item. It does nothing once ItemNo exceeds the item
-    ''' count.
+    ''' count. After the last item it loads the page again, and that load totals the answers.
     ''' </summary>
     Sub SessionValue(ByVal StudentItemAnswer As Integer, ByVal IntItemCount As Integer)
         Try
@@ -154,6 +151,7 @@ Public Class SurveyItems
                 SqlCommand.Dispose()
                 Session("ItemNo") = Session("ItemNo") + 1
                 GetSurveyItem(Session("ItemNo"))
+                If Session("ItemNo") > IntItemCount Then Response.Redirect("Surveyitems.aspx")
             End If
         Catch Ex As Exception
             ShowPanel("Label1", "Panel5", "Button1")
@@ -210,6 +208,12 @@ Public Class SurveyItems
 
         SqlQuery = "Insert into StudentResult (StudentCode, Domain_code, Domain_Result) Values (" & StudentCode & ",2," & IntLogicA & ")"
         InsertResult(SqlQuery)
+
+        SqlQuery = "Insert into StudentResult (StudentCode, Domain_code, Domain_Result) Values (@StudentCode,3,@VisualResult)"
+        SqlCommand.Parameters.AddWithValue("@StudentCode", StudentCode)
+        SqlCommand.Parameters.AddWithValue("@VisualResult", IntVisualA)
+        InsertResult(SqlQuery)
+        SqlCommand.Parameters.Clear()
 
         SqlQuery = "Insert into StudentResult (StudentCode, Domain_code, Domain_Result) Values (" & StudentCode & ",4," & IntNaturalA & ")"
         InsertResult(SqlQuery)
@@ -300,7 +304,7 @@ Public Class SurveyItems
         Sql_DataTable.Dispose()
         SqlCommand.Cancel()
         SqlCommand.Dispose()
-        If Session("ItemCount") > Session("ItemNo") Then
+        If Session("ItemCount") < Session("ItemNo") Then
             Session("ItemFinished") = "Finished"
             ShowPanel("LblResult", "PnlResult", "BtnResultOk")
         End If
@@ -312,6 +316,6 @@ Public Class SurveyItems
     End Sub
 
     Private Sub SurveyItems_Unload(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Unload
-
+        SqlConn.Close()
     End Sub
 End Class

@@ -35,8 +35,7 @@ Public Class ForumTests
         Assert.DoesNotContain(Comment, Student.Click("BtnSave", "TxtComment", Comment).Page)
         Dim Row As Object() = Site.Query("SELECT c.CommentDate FROM StudentCommunty c JOIN StudentID s ON s.StudentCode = c.StudentCode WHERE s.UserName = @p0 AND c.Comment = @p1", UserName, Comment).Single()
         Dim Stored As Date = Date.Parse(CStr(Row(0)), Globalization.CultureInfo.InvariantCulture)
-        Assert.Equal(TimeSpan.Zero, Stored.TimeOfDay)
-        Assert.InRange(Stored, Date.UtcNow.Date.AddDays(-1), Date.UtcNow.Date)
+        Assert.InRange(Stored, Date.UtcNow.AddDays(-1), Date.UtcNow)
         Assert.Contains(Comment, Student.Open("Fourms.aspx").Page)
     End Sub
 

@@ -22,8 +22,12 @@ Public Class RegisterLoginTests
         Assert.EndsWith("/mainpage.aspx", Student.Url.AbsolutePath)
         Assert.Equal("مرحباً طالب " & UserName, Student.Text("LblWelcome"))
         Assert.False(Student.IsShown("pnl"))
-        Dim Row As Object() = Site.Query("SELECT StudentName, MudName, IdaraName, SchoolName, SpecialEdu, Password, Email FROM StudentID WHERE UserName = @p0", UserName).Single()
-        Assert.Equal({"طالب " & UserName, "القاهرة", "مصر الجديدة", "مدرسة مصر الجديدة الثانوية بنين", 3L, "secret", UserName & "@example.com"}, Row)
+        Dim Row As Object() = Site.Query("SELECT StudentName, MudName, IdaraName, SchoolName, SpecialEdu, Email FROM StudentID WHERE UserName = @p0", UserName).Single()
+        Assert.Equal({"طالب " & UserName, "القاهرة", "مصر الجديدة", "مدرسة مصر الجديدة الثانوية بنين", 3L, UserName & "@example.com"}, Row)
+        ' Both passwords are stored as the same hash, never as typed.
+        Dim Stored As Object() = Site.Query("SELECT Password, RePassword FROM StudentID WHERE UserName = @p0", UserName).Single()
+        Assert.DoesNotContain("secret", CStr(Stored(0)))
+        Assert.Equal(Stored(0), Stored(1))
     End Sub
 
     <Fact>
