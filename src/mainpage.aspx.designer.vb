@@ -4,7 +4,7 @@ Option Explicit On
 Partial Public Class WebForm1
 
     '''<summary>
-    '''Control BtnStart.
+    '''BtnStart control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
@@ -13,7 +13,7 @@ Partial Public Class WebForm1
     Protected WithEvents BtnStart As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
-    '''Control BtnStart_DropShadowExtender.
+    '''BtnStart_DropShadowExtender control.
     '''</summary>
     '''<remarks>
     '''Auto-generated field.
