@@ -30,7 +30,7 @@ Partial Public Class Site
         ' missing user name or password counts as empty.
         If (Session.Item("UserName") <> "") And (Session.Item("password") <> "") Then
             If Session.Item("ItemFinished") = "Finished" Then
-                PnlResult.Visible = ("true")
+                PnlResult.Visible = True
                 ModalPopUpProperty("True", "label2", "PnlResult", "LblResult", "400", "100")
                 mdlpopup.Show()
                 ' The flag is cleared so the result popup shows only once per finish.
@@ -43,7 +43,7 @@ Partial Public Class Site
                 StrWelcome = "  مرحباً بك ضيفاً"
                 Session.Item("StudentName") = ""
             ElseIf Session.Item("StudentName") = "" Then
-                pnl.Visible = ("true")
+                pnl.Visible = True
                 mdlpopup.Show()
             End If
             LblWelcome.Text = StrWelcome
@@ -51,17 +51,17 @@ Partial Public Class Site
     End Sub
     Private Sub btnok_Click(sender As Object, e As System.EventArgs) Handles btnok.Click
         mdlpopup.Hide()
-        pnl.Visible = ("False")
+        pnl.Visible = False
         Response.Redirect("register.aspx")
 
     End Sub
     Protected Sub ImgButtonGal1_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal1.Click
-        Panel1.Visible = ("True")
+        Panel1.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal1", "Panel1", "LblGal1", "400", "200")
     End Sub
     Protected Sub BtnGal1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnGal1.Click
         mdlpopup.Hide()
-        Panel1.Visible = ("False")
+        Panel1.Visible = False
     End Sub
     ''' <summary>
     ''' One shared popup extender serves every panel; each call retargets it and shows it at once.
@@ -81,36 +81,36 @@ Partial Public Class Site
         End With
     End Sub
     Private Sub ImgButtonGal2_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal2.Click
-        Panel2.Visible = ("True")
+        Panel2.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal2", "Panel2", "LblGal2", "400", "200")
     End Sub
     Private Sub ImgButtonGal3_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal3.Click
-        Panel3.Visible = ("True")
+        Panel3.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal3", "Panel3", "LblGal3", "400", "200")
     End Sub
 
     Private Sub BtnGal2_Click(sender As Object, e As EventArgs) Handles BtnGal2.Click
         mdlpopup.Hide()
-        Panel2.Visible = ("False")
+        Panel2.Visible = False
     End Sub
     Private Sub BtnGal3_Click(sender As Object, e As EventArgs) Handles BtnGal3.Click
         mdlpopup.Hide()
-        Panel3.Visible = ("False")
+        Panel3.Visible = False
     End Sub
     Private Sub BtnGal4_Click(sender As Object, e As EventArgs) Handles BtnGal4.Click
         mdlpopup.Hide()
-        Panel4.Visible = ("False")
+        Panel4.Visible = False
     End Sub
     Private Sub BtnGal6_Click(sender As Object, e As EventArgs) Handles BtnGal6.Click
         mdlpopup.Hide()
-        Panel6.Visible = ("False")
+        Panel6.Visible = False
     End Sub
     Private Sub ImgButtonGal4_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal4.Click
-        Panel4.Visible = ("True")
+        Panel4.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal4", "Panel4", "LblGal4", "400", "200")
     End Sub
     Private Sub ImgButtonGal6_Click(sender As Object, e As ImageClickEventArgs) Handles ImgButtonGal6.Click
-        Panel6.Visible = ("True")
+        Panel6.Visible = True
         ModalPopUpProperty("false", "ImgButtonGal6", "Panel6", "LblGal6", "400", "200")
     End Sub
     Private Sub BtnResultOk_Click(sender As Object, e As EventArgs) Handles BtnResultOk.Click

@@ -41,7 +41,6 @@ Public Class About
     End Sub
 
     Protected Sub Submit2_Click(sender As Object, e As EventArgs) Handles Submit2.Click
-        Dim RTVal As Integer
         Dim SpecialEduSelected As Integer
         If Not IsValid Then Exit Sub
         SqlConn = New SqlConnection(Session("Connection"))
@@ -95,7 +94,7 @@ Public Class About
             SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUserName.Text, TxtPassword.Text))
             SqlCommand.Parameters.AddWithValue("@RePassword", Passwords.Hash(TxtUserName.Text, TxtRe_EnterPassword.Text))
             SqlCommand.Parameters.AddWithValue("@Email", TxtEMail.Text.ToString)
-            RTVal = SqlCommand.ExecuteNonQuery
+            SqlCommand.ExecuteNonQuery()
             SqlQuery = "SELECT UserName, Password, StudentName, StudentCode FROM StudentID WHERE (UserName = @UserName and Password = @Password)"
             SqlCommand = New SqlCommand
             SqlCommand.Connection = SqlConn

@@ -198,7 +198,7 @@ Partial Public Class login
             SqlCommand.Parameters.AddWithValue("@Password", Passwords.Hash(TxtUsername.Text, TxtPassword.Text))
             SqlCommand.Parameters.AddWithValue("@RePassword", Passwords.Hash(TxtUsername.Text, TxtRe_EnterPassword.Text))
             SqlCommand.Parameters.AddWithValue("@Email", TxtEMail.Text.ToString)
-            Dim tmp As Integer = SqlCommand.ExecuteNonQuery
+            SqlCommand.ExecuteNonQuery()
             SqlQuery = "SELECT UserName, Password, StudentName, StudentCode FROM StudentID WHERE (UserName = ? and Password = ?)"
             SqlCommand = New OleDb.OleDbCommand
 

@@ -176,7 +176,7 @@ Public Class SurveyItems
             .Y = "250"
             .Show()
             .Focus()
-            .Enabled = 1
+            .Enabled = True
         End With
     End Sub
 
