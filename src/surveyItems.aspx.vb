@@ -202,7 +202,6 @@ Public Class SurveyItems
             SqlDataReader.Close()
         End If
 
-        ' InsertResult runs the SqlQuery field, so each insert is assigned there before the call.
         SqlQuery = "Insert into StudentResult (StudentCode, Domain_code, Domain_Result) Values (" & StudentCode & ",1," & IntLingA & ")"
         InsertResult(SqlQuery)
 
@@ -311,7 +310,7 @@ Public Class SurveyItems
 
     End Sub
     Public Sub InsertResult(ByVal StrSqlQuery As String)
-        SqlCommand.CommandText = SqlQuery
+        SqlCommand.CommandText = StrSqlQuery
         SqlCommand.ExecuteNonQuery()
     End Sub
 
